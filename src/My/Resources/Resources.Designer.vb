@@ -97,25 +97,23 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Looks up a localized string similar to &lt;start language: dutch&gt;
-        '''1 - Windows 7 Creator screen editor
-        '''2 - nederlands
-        '''3 - Selecteer een afbeelding.
-        '''4 - Afbeelding bevestigen?
-        '''5 - Inloggen!
-        '''6 - Windows creator editor
-        '''7 - Afbeelding
-        '''8 - Afbeelding toevoegen
-        '''9 - Afbeelding verwijderen
-        '''10 - Back-up maken
-        '''11 - Terugzetten
-        '''12 - Afbeelding bewerken
-        '''13 - Herstarten
-        '''14 - Bestanden openen
-        '''15 - De bestanden zijn geopend in de Windows Explorer.
-        '''16 - Bestanden worden geopend in de Windows Explorer.
-        '''17 - De bestanden kunnen normaal bewerkt worden.
-        '''18 - E [rest of string was truncated]&quot;;.
+        '''  Looks up a localized string similar to &lt;start language: Dutch (Nederlands)&gt;
+        '''1 - Selecteer een taal uit de lijst:
+        '''3 - Selecteer een afbeelding
+        '''4 - Wachtwoord
+        '''5 - Doorgaan
+        '''6 - Schaduw en knoppen
+        '''7 - Afbeeldingen
+        '''8 - Testen
+        '''9 - Achtergrond instellen
+        '''10 - Standaard achtergrond
+        '''11 - Sluiten
+        '''12 - Over
+        '''13 - Taal
+        '''14 - Computer is vergrendeld
+        '''15 - Lichte tekstschaduw, donkere knoppen
+        '''16 - Donkere tekstschaduw, lichte knoppen
+        '''17 -  [rest of string was truncated]&quot;;.
         '''</summary>
         Friend ReadOnly Property ASEL() As String
             Get
