@@ -1,0 +1,45 @@
+' The rules the jobs rest on: Init's reading of the shipped language file and schadow's ButtonSet.
+Public Class RuleTests
+    Inherits HostTest
+
+    Private ReadOnly lang As New Init
+
+    <Fact>
+    Sub LangLineFindsEveryTextTheCodeReadsInBothLanguagesAndNothingElse()
+        For Each language In {"Dutch (Nederlands)", "English"}
+            For Each number In Enumerable.Range(1, 31).Except({2, 30})
+                Assert.False(String.IsNullOrEmpty(lang.get_lang_line(language, number)), language & " " & number)
+            Next
+            Assert.Null(lang.get_lang_line(language, 2))
+            Assert.Null(lang.get_lang_line(language, 30))
+        Next
+        Assert.Equal("Fout", lang.get_lang_line("Dutch (Nederlands)", 22))
+        Assert.Equal("Password", lang.get_lang_line("English", 4))
+        Assert.Null(lang.get_lang_line("Dutch", 4))
+    End Sub
+
+    <Fact>
+    Sub SetLanguageAgainKeepsOneSetOfStylesAndTheFilterPatterns()
+        lang.set_language("English")
+        lang.set_language("English")
+        Assert.Equal({"Light text shadow, dark buttons", "Dark text shadow, light buttons", "No text shadow, opaque buttons"}, Global.My.MyProject.Forms.schadow.ComboBox1.Items.Cast(Of String)())
+        Assert.Equal("Images (*.jpg;*.jpeg;*.png;*.bmp;*.gif;*.tif)|*.jpg;*.jpeg;*.png;*.bmp;*.gif;*.tif", Global.My.MyProject.Forms.Form1.OpenFileDialog1.Filter)
+    End Sub
+
+    <Fact>
+    Sub LanguageAvailableOnlyForAStartTagThatNamesTheSavedLanguage()
+        Assert.True(lang.language_avaible())
+        Global.My.MySettings.Default.Taal = "Engl"
+        Assert.False(lang.language_avaible())
+    End Sub
+
+    <Fact>
+    Sub MissingButtonSetReadsAsTheFirstStyle()
+        Using key = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI", True)
+            key.DeleteValue("ButtonSet", False)
+        End Using
+        lang.set_language("English")
+        Global.My.MyProject.Forms.schadow.Show()
+        Assert.Equal(0, Global.My.MyProject.Forms.schadow.ComboBox1.SelectedIndex)
+    End Sub
+End Class
