@@ -46,16 +46,24 @@ Friend Module Host
     End Function
 
     ' Runs the action and answers each modal window it opens: a file dialog with Open, a message
-    ' box with the answer. Returns their captions.
+    ' box with the answer. Returns their captions. Mono's file dialog deadlocks when it is closed
+    ' while it makes the thumbnails of the folder it has listed, so Open waits a tick after the list.
     Function Answering(action As Action, Optional answer As DialogResult = DialogResult.OK) As List(Of String)
         Dim captions As New List(Of String)
         Dim seen As New HashSet(Of Form)
+        Dim listed As New HashSet(Of Form)
         Using timer As New Timer With {.Interval = 500}
             AddHandler timer.Tick, Sub()
                                        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Modal).ToList()
                                            If seen.Add(f) Then captions.Add(f.Text) : Continue For
                                            Dim open = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Open")
-                                           If open IsNot Nothing Then open.PerformClick() Else f.DialogResult = answer
+                                           If open Is Nothing Then
+                                               f.DialogResult = answer
+                                           ElseIf listed.Contains(f) Then
+                                               open.PerformClick()
+                                           ElseIf f.Controls.OfType(Of ListView)().Any(Function(l) l.Items.Count > 0) Then
+                                               listed.Add(f)
+                                           End If
                                        Next
                                    End Sub
             timer.Start()

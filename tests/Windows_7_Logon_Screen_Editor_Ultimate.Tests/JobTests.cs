@@ -59,8 +59,8 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Tests
             }
         }
 
-        // Answers the file dialog that the action opens with the file, once Mono's dialog has made
-        // its thumbnails (closing it before then deadlocks Mono).
+        // Answers the file dialog that the action opens with the file, once Mono's dialog has listed
+        // its folder and made the thumbnails (closing it before then deadlocks Mono).
         static void Choosing(string file, Action action)
         {
             Stopwatch shown = null;
@@ -68,7 +68,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Tests
             timer.Tick += (s, e) =>
             {
                 Form dialog = Application.OpenForms.Cast<Form>().FirstOrDefault(form => form.Modal);
-                shown = shown ?? (dialog != null ? Stopwatch.StartNew() : null);
+                shown = shown ?? (dialog != null && All(dialog).OfType<ListView>().Any(list => list.Items.Count > 0) ? Stopwatch.StartNew() : null);
                 if (shown != null && shown.ElapsedMilliseconds > 1500)
                 {
                     timer.Stop();
