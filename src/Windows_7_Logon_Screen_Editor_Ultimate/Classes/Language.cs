@@ -24,15 +24,14 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Classes
             TextReader reader = new StreamReader(mainfolder + @"\Languages\" + new Settingsclass().GetCurrentLanguage() + ".lef");
             do
             {
-                string line = reader.ReadLine();
-                string key = Regex.Split(line, "=")[0];
-                if (key == form.Name)
+                string[] pair = Regex.Split(reader.ReadLine(), "=");
+                if (pair[0] == form.Name)
                 {
-                    form.Text = Regex.Split(line, "=")[1];
+                    form.Text = pair[1];
                 }
-                else if (key.StartsWith(form.Name + "."))
+                else if (pair[0].StartsWith(form.Name + "."))
                 {
-                    SetText(form.Controls, key.Substring(form.Name.Length + 1), Regex.Split(line, "=")[1]);
+                    SetText(form.Controls, pair[0].Substring(form.Name.Length + 1), pair[1]);
                 }
             }
             while (reader.Peek() != -1);
@@ -47,11 +46,11 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Classes
             TextReader reader = new StreamReader(mainfolder + @"\Languages\" + new Settingsclass().GetCurrentLanguage() + ".lef");
             do
             {
-                string line = reader.ReadLine();
-                if (Regex.Split(line, "=")[0] == form.Name + "." + name)
+                string[] pair = Regex.Split(reader.ReadLine(), "=");
+                if (pair[0] == form.Name + "." + name)
                 {
                     reader.Close();
-                    return Regex.Split(line, "=")[1];
+                    return pair[1];
                 }
             }
             while (reader.Peek() != -1);
