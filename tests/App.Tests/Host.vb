@@ -28,9 +28,19 @@ Friend Module Host
         Using key = Registry.LocalMachine.CreateSubKey(Background)
             key.SetValue("OEMBackground", 0, RegistryValueKind.DWord)
         End Using
+        Edition = "Windows 7 Ultimate"
         File.WriteAllText(LanguageFile, Global.My.Resources.ASEL)
         Global.My.MySettings.Default.Taal = language
     End Sub
+
+    ' The edition's name, which Windows 7's My.Computer.Info.OSFullName reads.
+    WriteOnly Property Edition As String
+        Set(value As String)
+            Using key = Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion")
+                key.SetValue("ProductName", value)
+            End Using
+        End Set
+    End Property
 
     ' The tests' own folder: the registry and the pictures they choose.
     Friend ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "App.Tests." & Process.GetCurrentProcess().Id)).FullName

@@ -16,16 +16,18 @@ Public Class JobTests
         File.Delete(LanguageFile)
         Global.My.MySettings.Default.Taal = ""
         Dim first = Forms.eerste
-        ' Mono's OSFullName is "Unix": the Windows 7 check shows its message and closes eerste.
-        Assert.Equal({"Error"}, Answering(Sub() first.Show()))
+        Assert.Empty(Answering(Sub() first.Show()))
         Assert.Equal(Global.My.Resources.ASEL, File.ReadAllText(LanguageFile))
         Assert.Equal({"Dutch (Nederlands)", "English"}, first.ComboBox1.Items.Cast(Of String)())
-        Assert.True(first.IsDisposed)
+        Assert.True(first.Visible)
         Assert.False(Forms.Form1.Visible)
+        first.Close()
 
         Global.My.MySettings.Default.Taal = "English"
         Dim again = Forms.eerste
-        Assert.Equal({"Error", "Error"}, Answering(Sub() again.Show()))
+        ' Form1's folder check shows its error under Mono, which has no machine windir.
+        Assert.Equal({"Error"}, Answering(Sub() again.Show()))
+        Assert.True(again.IsDisposed)
         Assert.True(Forms.Form1.Visible)
         Assert.Equal("Set background", Forms.Form1.ToolStripButton2.Text)
         Assert.True(Forms.Form1.beginanim.Enabled)
@@ -35,9 +37,7 @@ Public Class JobTests
     Sub V2_ChosenLanguageIsAppliedSavedAndForm1FadesIn()
         Global.My.MySettings.Default.Taal = ""
         Dim start = Forms.eerste
-        ' A flag other than "normal" skips the Windows 7 check that Mono fails.
-        start.Label2.Text = ""
-        start.Show()
+        Assert.Empty(Answering(Sub() start.Show()))
         start.ComboBox1.SelectedItem = "Dutch (Nederlands)"
         Assert.True(start.Button1.Enabled)
         Answering(Sub() start.Button1.PerformClick())

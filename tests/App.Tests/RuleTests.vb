@@ -1,4 +1,5 @@
-' The rules the jobs rest on: Init's reading of the shipped language file and schadow's ButtonSet.
+' The rules the jobs rest on: eerste's Windows 7 check, Init's reading of the shipped language file
+' and schadow's ButtonSet.
 Public Class RuleTests
     Inherits HostTest
 
@@ -31,6 +32,16 @@ Public Class RuleTests
         Assert.True(lang.language_avaible())
         Global.My.MySettings.Default.Taal = "Engl"
         Assert.False(lang.language_avaible())
+    End Sub
+
+    <Fact>
+    Sub StartRefusesAnEditionOtherThanWindows7()
+        Edition = "Windows Vista Business"
+        Global.My.MySettings.Default.Taal = ""
+        Dim start = Global.My.MyProject.Forms.eerste
+        Assert.Equal({"Error"}, Answering(Sub() start.Show()))
+        Assert.True(start.IsDisposed)
+        Edition = "Windows 7 Ultimate"
     End Sub
 
     <Fact>
