@@ -19,10 +19,12 @@ Friend Module Host
     Friend Const Background As String = "Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background"
     Private prepared As Boolean
 
-    ' HKLM lies in a folder of the tests; the program folder holds ASELF.lang as eerste writes it.
+    ' HKLM and windir lie in a folder of the tests; the program folder holds ASELF.lang as eerste
+    ' writes it.
     Sub Prepare(Optional language As String = "English")
         If Not prepared Then
-            Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Folder)
+            System.Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Folder)
+            System.Environment.SetEnvironmentVariable("windir", Folder)
             prepared = True
         End If
         Using key = Registry.LocalMachine.CreateSubKey(Background)
@@ -44,6 +46,9 @@ Friend Module Host
 
     ' The tests' own folder: the registry and the pictures they choose.
     Friend ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "App.Tests." & Process.GetCurrentProcess().Id)).FullName
+
+    ' The logon screen's custom background under windir.
+    Friend ReadOnly BackgroundFile As String = Path.Combine(Folder, "system32", "oobe", "info", "backgrounds", "backgroundDefault.jpg")
 
     Function LanguageFile() As String
         Return Path.Combine(Global.My.MyProject.Application.Info.DirectoryPath, "ASELF.lang")

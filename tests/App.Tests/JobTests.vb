@@ -25,8 +25,7 @@ Public Class JobTests
 
         Global.My.MySettings.Default.Taal = "English"
         Dim again = Forms.eerste
-        ' Form1's folder check shows its error under Mono, which has no machine windir.
-        Assert.Equal({"Error"}, Answering(Sub() again.Show()))
+        Assert.Empty(Answering(Sub() again.Show()))
         Assert.True(again.IsDisposed)
         Assert.True(Forms.Form1.Visible)
         Assert.Equal("Set background", Forms.Form1.ToolStripButton2.Text)
@@ -51,13 +50,23 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub V3_Form1LoadShowsUserGlassAndDefaultBackground()
-        ' Mono has no machine windir, so the folder check shows its error.
-        Assert.Equal({"Error"}, Answering(Sub() Forms.Form1.Show()))
-        Assert.Equal(Environment.UserName, Forms.Form1.Label1.Text)
+    Sub V3_Form1LoadShowsUserGlassAndTheBackgroundThatIsOn()
+        Assert.Empty(Answering(Sub() Forms.Form1.Show()))
+        Assert.True(Directory.Exists(Path.GetDirectoryName(BackgroundFile)))
+        Assert.Equal(System.Environment.UserName, Forms.Form1.Label1.Text)
         Assert.Equal(Color.Black, Forms.Form1.BackColor)
         Assert.Null(Forms.Form1.aeropanel.BackgroundImage)
         Assert.Equal(New Size(640, 480), Forms.Form1.Panel2.BackgroundImage.Size)
+
+        Using custom As New Bitmap(64, 48)
+            custom.Save(BackgroundFile, Imaging.ImageFormat.Jpeg)
+        End Using
+        Using key = Registry.LocalMachine.OpenSubKey(Background, True)
+            key.SetValue("OEMBackground", 1, RegistryValueKind.DWord)
+        End Using
+        CloseAll()
+        Assert.Empty(Answering(Sub() Forms.Form1.Show()))
+        Assert.Equal(New Size(64, 48), Forms.Form1.Panel2.BackgroundImage.Size)
     End Sub
 
     <Fact>
@@ -68,27 +77,30 @@ Public Class JobTests
             small.Save(picture, Imaging.ImageFormat.Png)
         End Using
         Forms.Form1.OpenFileDialog1.FileName = picture
-        ' The copy to the machine windir ends in a NullReferenceException under Mono.
-        Assert.Throws(Of NullReferenceException)(Sub() Answering(Sub() Forms.Form1.ToolStripButton2.PerformClick()))
+        Assert.Equal({"Select an image", "Done"}, Answering(Sub() Forms.Form1.ToolStripButton2.PerformClick()))
         Assert.Equal(1, OEMBackground())
+        Assert.Equal(File.ReadAllBytes(picture), File.ReadAllBytes(BackgroundFile))
     End Sub
 
     <Fact>
     Sub V5_DroppedPictureAsksAboveTheLimitAndIsSetBelowIt()
         ShowForm1()
+        File.Delete(BackgroundFile)
         Dim drop = Function(file As String) Answering(Sub() Raise(Forms.Form1.Panel2, "DragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)), DialogResult.No)
         Assert.Empty(drop("notes.txt"))
         Dim large = Path.Combine(Folder, "large.JPG")
         File.WriteAllBytes(large, New Byte(300 * 1024) {})
         Assert.Equal({"ASE"}, drop(large))
         Assert.Equal(0, OEMBackground())
+        Assert.False(File.Exists(BackgroundFile))
 
         Dim small = Path.Combine(Folder, "small.png")
         Using picture As New Bitmap(64, 48)
             picture.Save(small, Imaging.ImageFormat.Png)
         End Using
-        Assert.Throws(Of NullReferenceException)(Sub() drop(small))
+        Assert.Equal({"Done"}, drop(small))
         Assert.Equal(1, OEMBackground())
+        Assert.True(File.Exists(BackgroundFile))
     End Sub
 
     <Fact>

@@ -1,5 +1,5 @@
-' The rules the jobs rest on: eerste's Windows 7 check, Init's reading of the shipped language file
-' and schadow's ButtonSet.
+' The rules the jobs rest on: eerste's Windows 7 check, Init's reading of the shipped language file,
+' Form1's shrinking of a large picture and schadow's ButtonSet.
 Public Class RuleTests
     Inherits HostTest
 
@@ -42,6 +42,31 @@ Public Class RuleTests
         Assert.Equal({"Error"}, Answering(Sub() start.Show()))
         Assert.True(start.IsDisposed)
         Edition = "Windows 7 Ultimate"
+    End Sub
+
+    <Fact>
+    Sub LargePictureAnsweredYesIsShrunkToTheLimit()
+        Dim picture = Path.Combine(Folder, "noise.jpg")
+        Using noise As New Bitmap(1024, 768, Imaging.PixelFormat.Format24bppRgb)
+            Dim bits = noise.LockBits(New Rectangle(Point.Empty, noise.Size), Imaging.ImageLockMode.WriteOnly, noise.PixelFormat)
+            Dim pixels(bits.Stride * bits.Height - 1) As Byte
+            Call New Random(7).NextBytes(pixels)
+            Runtime.InteropServices.Marshal.Copy(pixels, 0, bits.Scan0, pixels.Length)
+            noise.UnlockBits(bits)
+            noise.Save(picture, Imaging.ImageFormat.Jpeg)
+        End Using
+        Assert.True(New FileInfo(picture).Length > 256 * 1024)
+
+        Dim form = Global.My.MyProject.Forms.Form1
+        Answering(Sub() form.Show())
+        form.OpenFileDialog1.FileName = picture
+        Answering(Sub() form.ToolStripButton2.PerformClick(), DialogResult.Yes)
+        Assert.Equal(1, OEMBackground())
+        Assert.True(New FileInfo(BackgroundFile).Length < 257 * 1024)
+        Using shrunk = Image.FromFile(BackgroundFile)
+            Assert.True(shrunk.Width < 1024 AndAlso shrunk.Height < 768)
+        End Using
+        Assert.False(File.Exists(Path.Combine(Global.My.MyProject.Application.Info.DirectoryPath, "resized_image.jpg")))
     End Sub
 
     <Fact>
