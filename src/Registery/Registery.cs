@@ -56,6 +56,7 @@ namespace Registery
             {
                 backgroundroot.SetValue("OEMBackground", 0, RegistryValueKind.DWord);
             }
+            backgroundroot.Close();
             #endregion set Registery keys to their default value if something is wrong
         }
         #endregion Private Functions
@@ -92,8 +93,12 @@ namespace Registery
                     }
                     else
                     {
-                        Image image = Image.FromStream(File);
+                        // The image is decoded from a copy in memory, which it keeps, so the file
+                        // can be closed first, even when the decoding fails.
+                        MemoryStream memory = new MemoryStream();
+                        File.CopyTo(memory);
                         File.Close();
+                        Image image = Image.FromStream(memory);
                         return image;
                     }
                 }
@@ -125,6 +130,7 @@ namespace Registery
             root = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Windows\\CurrentVersion\\Authentication\\LogonUI\\Background", true);
 
             root.SetValue("OEMBackground", 1, RegistryValueKind.DWord);
+            root.Close();
 
             // The old file is deleted first because OpenWrite opens without truncating. Writing a
             // smaller image over a larger one would otherwise leave the old file's trailing bytes
@@ -134,17 +140,30 @@ namespace Registery
                 System.IO.File.Delete(Systemimagelocation);
                 FileStream File = System.IO.File.OpenWrite(Systemimagelocation);
                 // The returned stream's whole contents are copied into the file with WriteTo;
-                // Flush and Close then commit them to disk and release the handle.
-                resi.resizeImageToPropperSizeAndSave(imageLocation).WriteTo(File);
-                File.Flush();
-                File.Close();
+                // Flush and Close then commit them to disk and release the handle, which Close
+                // does also when the picture cannot be read.
+                try
+                {
+                    resi.resizeImageToPropperSizeAndSave(imageLocation).WriteTo(File);
+                    File.Flush();
+                }
+                finally
+                {
+                    File.Close();
+                }
             }
             else
             {
                 FileStream File = System.IO.File.OpenWrite(Systemimagelocation);
-                resi.resizeImageToPropperSizeAndSave(imageLocation).WriteTo(File);
-                File.Flush();
-                File.Close();
+                try
+                {
+                    resi.resizeImageToPropperSizeAndSave(imageLocation).WriteTo(File);
+                    File.Flush();
+                }
+                finally
+                {
+                    File.Close();
+                }
             }
         }
 
@@ -157,6 +176,7 @@ namespace Registery
         {
             RegistryKey root = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Windows\\CurrentVersion\\Authentication\\LogonUI\\Background", true);
             root.SetValue("OEMBackground", 0, RegistryValueKind.DWord);
+            root.Close();
         }
 
         /// <summary>
@@ -169,11 +189,13 @@ namespace Registery
             {
                 RegistryKey root = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Windows\\CurrentVersion\\Policies\\System", true);
                 root.SetValue("shutdownwithoutlogon", 1, RegistryValueKind.DWord);
+                root.Close();
             }
             else
             {
                 RegistryKey root = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Windows\\CurrentVersion\\Policies\\System", true);
                 root.SetValue("shutdownwithoutlogon", 0, RegistryValueKind.DWord);
+                root.Close();
             }
         }
 
@@ -245,10 +267,12 @@ namespace Registery
             {
                 RegistryKey root = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Windows\\CurrentVersion\\Policies\\System", true);
                 root.SetValue("dontdisplaylastusername", 0, RegistryValueKind.DWord);
+                root.Close();
             }else
             {
                 RegistryKey root = Registry.LocalMachine.OpenSubKey("Software\\Microsoft\\Windows\\CurrentVersion\\Policies\\System", true);
                 root.SetValue("dontdisplaylastusername", 1, RegistryValueKind.DWord);
+                root.Close();
             }
         }
 

@@ -493,6 +493,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate
                     toolStrip2.BackgroundImage = null;
                     if (advancedmode)
                     {
+                        AdvancedPanel.Visible = true;
                         toolStrip1.Renderer = new OverrideControls.ToolStripOverride();
                         toolStrip2.Renderer = new OverrideControls.ToolStripOverride();
                         NormalPanel.BackColor = Color.Black;
@@ -681,8 +682,10 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate
             if (File.Exists(path))
             {
                 FileStream fs = new FileStream(path, FileMode.Open, FileAccess.Read);
-                userimage = Image.FromStream(fs);
+                MemoryStream memory = new MemoryStream();
+                fs.CopyTo(memory);
                 fs.Close();
+                userimage = Image.FromStream(memory);
             }
             else
             {
@@ -691,6 +694,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate
             // Centres the picture, shifted 3 px left and 20 px up, while the frame is centred and
             // shifted 16 px up, so the picture sits inside the frame.
             e.Graphics.DrawImage(userimage, this.PreviewPanel.Width / 2 - userimage.Width / 2 - 3, this.PreviewPanel.Height / 2 - userimage.Height / 2 - 20, userimage.Width, userimage.Height);
+            userimage.Dispose();
             Image frame = Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.Image_frame;
             e.Graphics.DrawImage(frame, this.PreviewPanel.Width / 2 - frame.Width / 2, this.PreviewPanel.Height / 2 - frame.Height / 2 - 16, frame.Width, frame.Height);
             SolidBrush shadow = null;
@@ -714,6 +718,8 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate
             // next covers all but a dark edge.
             e.Graphics.DrawString(Environment.GetEnvironmentVariable("USERNAME"), drawFont, shadow, this.PreviewPanel.Width / 2 - (int)(textsize.Width / 2) + 2, this.PreviewPanel.Height / 2 + 74, StringFormat.GenericDefault);
             e.Graphics.DrawString(Environment.GetEnvironmentVariable("USERNAME"), drawFont, Brushes.White, this.PreviewPanel.Width / 2 - (int)(textsize.Width / 2), this.PreviewPanel.Height / 2 + 73, StringFormat.GenericDefault);
+            drawFont.Dispose();
+            shadow.Dispose();
             Image datenext = null;
             if (Style == Type.type1)
             {

@@ -127,6 +127,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Tests
             Main main = new Main { firsttime = true };
             FirstTimeUse setup = new FirstTimeUse { Owner = main };
             main.Show();
+            main.Refresh();
             main.Enabled = false;
             setup.Show();
             Assert.Equal(new[] { "English.lef", "Nederlands.lef" }, Directory.GetFiles(Path.Combine(UserFolder, "Languages")).Select(Path.GetFileName).OrderBy(name => name));
@@ -144,6 +145,8 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Tests
             Assert.Equal("Achtergrond instellen", Item(main, "SetBackgroundButton").Text);
             Assert.True(main.Enabled);
             Assert.True(setup.IsDisposed);
+            main.Refresh();
+            Assert.True(Find<Panel>(main, "AdvancedPanel").Visible);
         }
 
         [Fact]

@@ -14,11 +14,12 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Classes
     {
         public MemoryStream resizeImageToPropperSizeAndSave(string path)
         {
-            FileStream file = new FileStream(path, FileMode.Open, FileAccess.Read);
-            Image source = Image.FromStream(file);
-            Bitmap resized = new Bitmap(source, Screen.PrimaryScreen.Bounds.Size);
-            source.Dispose();
-            file.Close();
+            Bitmap resized;
+            using (FileStream file = new FileStream(path, FileMode.Open, FileAccess.Read))
+            using (Image source = Image.FromStream(file))
+            {
+                resized = new Bitmap(source, Screen.PrimaryScreen.Bounds.Size);
+            }
             Settingsclass settings = new Settingsclass();
             if (settings.GetCustomImageQuality())
             {

@@ -56,18 +56,14 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Controls
         {
             if (down == true)
             {
-                // Only pointer positions within the control's width resize the bar, so dragging
-                // past the right edge keeps the last width.
-                if(e.X <= this.Width)
-                {
-                pictureBox1.Size = new System.Drawing.Size(e.X, pictureBox1.Size.Height);
+                // A pointer past the right edge gives the full width, so a fast drag reaches 100.
+                pictureBox1.Size = new System.Drawing.Size(System.Math.Min(e.X, this.Width - 3), pictureBox1.Size.Height);
                 int val = (int)((((double)pictureBox1.Size.Width / (double)(this.Width-3))) * 100.0);
                 if (val > 100)
                 {
                     val = 100;
                 }
                 value = val;
-                }
             }
         }
 
@@ -88,16 +84,13 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Controls
         {
             if (down == true)
             {
-                if (e.X <= this.Width)
+                pictureBox1.Size = new System.Drawing.Size(System.Math.Min(e.X, this.Width - 3), pictureBox1.Size.Height);
+                int val = (int)((((double)pictureBox1.Size.Width / (double)(this.Width-3))) * 100.0);
+                if (val > 100)
                 {
-                    pictureBox1.Size = new System.Drawing.Size(e.X, pictureBox1.Size.Height);
-                    int val = (int)((((double)pictureBox1.Size.Width / (double)(this.Width-3))) * 100.0);
-                    if (val > 100)
-                    {
-                        val = 100;
-                    }
-                    value = val;
+                    val = 100;
                 }
+                value = val;
             }
         }
 
