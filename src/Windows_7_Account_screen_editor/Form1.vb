@@ -94,7 +94,10 @@ Public Class Form1
                 ' exists. With flag 0, the built-in preview from the designer stays.
                 If File.Exists(Environment.GetEnvironmentVariable("windir", EnvironmentVariableTarget.Machine).ToString & "\system32\oobe\info\backgrounds\backgroundDefault.jpg") Then
                     Dim FS = New FileStream(Environment.GetEnvironmentVariable("windir", EnvironmentVariableTarget.Machine).ToString & "\system32\oobe\info\backgrounds\backgroundDefault.jpg", FileMode.Open, FileAccess.Read)
-                    Panel2.BackgroundImage = System.Drawing.Image.FromStream(FS)
+                    ' The image is decoded from a copy in memory, which it keeps once FS is closed.
+                    Dim geheugen As New MemoryStream
+                    FS.CopyTo(geheugen)
+                    Panel2.BackgroundImage = System.Drawing.Image.FromStream(geheugen)
                     FS.Close()
                 End If
             End If
@@ -112,13 +115,13 @@ Public Class Form1
     '
 #Region "input foto groden"
     ''' <summary>
-    ''' Integer division truncates. A file of 263,000 bytes reports 256 and so is not treated as
-    ''' over the 256 KB limit.
+    ''' Rounds up to whole KB. A file of 263,000 bytes reports 257 and so is over the 256 KB
+    ''' limit.
     ''' </summary>
     Private Function GetFileSize(ByVal strFile As String) As Long
         Dim fi As New FileInfo(strFile)
         ' convert to kb
-        Return fi.Length \ 1024
+        Return (fi.Length + 1023) \ 1024
     End Function
 #End Region
     '
@@ -251,37 +254,42 @@ Public Class Form1
                         ' names are swapped and swapped back below, so the bitmap gets width ×
                         ' height at resize_count percent. For example, 1920 × 1080 at 80 gives
                         ' 1536 × 864, rounded to Integer on assignment.
-                        Dim oldxsize = System.Drawing.Image.FromStream(bestandstream).Height / 100 * resize_count
-                        Dim oldysize = System.Drawing.Image.FromStream(bestandstream).Width / 100 * resize_count
+                        Dim bronimg = System.Drawing.Image.FromStream(bestandstream)
+                        Dim oldxsize = bronimg.Height / 100 * resize_count
+                        Dim oldysize = bronimg.Width / 100 * resize_count
                         Dim newimagex As Integer = oldysize
                         Dim newimagey As Integer = oldxsize
                         Dim tempimg As New Drawing.Bitmap(newimagex, newimagey)
                         Using g As Graphics = Graphics.FromImage(tempimg)
-                            g.DrawImage(System.Drawing.Image.FromStream(bestandstream), 0, 0, tempimg.Width, tempimg.Height)
+                            g.DrawImage(bronimg, 0, 0, tempimg.Width, tempimg.Height)
                         End Using
                         ' This overwrites the same file in the program folder on every pass, so
                         ' that folder must be writable.
                         tempimg.Save(My.Application.Info.DirectoryPath & "\resized_image.jpg", Imaging.ImageFormat.Jpeg)
+                        bronimg.Dispose()
+                        tempimg.Dispose()
 
                         ' Larger originals shrink in bigger steps per pass. The step is 10 points
-                        ' under 1024 KB, 20 between 1025 and 2047, 30 up to 4095, and 40 above
-                        ' 4096. A 3000 KB file tries 100%, 70%, 40% and so on. The step is applied
-                        ' after the save, so the first saved file is always full size.
+                        ' under 1024 KB, 20 between 1025 and 2047, 30 up to 4095, and 40 from
+                        ' 4096. A 3000 KB file tries 100%, 70%, 40% and so on, but never under 1%,
+                        ' as a bitmap needs a size above 0. The step is applied after the save, so
+                        ' the first saved file is always full size.
                         If filesize < 1024 Then
                             resize_count = resize_count - 10
                         ElseIf filesize > 1024 And filesize < 2048 Then
                             resize_count = resize_count - 20
                         ElseIf filesize < 4096 Then
                             resize_count = resize_count - 30
-                        ElseIf filesize > 4096 Then
+                        ElseIf filesize >= 4096 Then
                             resize_count = resize_count - 40
                         End If
+                        If resize_count < 1 Then resize_count = 1
 
-                        ' The size is in whole KB, truncated. A file of 256.9 KB counts as 256 and
-                        ' ends the loop.
+                        ' The size is in whole KB, rounded up. A file of 256.1 KB counts as 257 and
+                        ' the loop goes on.
                         bestandgroote = GetFileSize(My.Application.Info.DirectoryPath & "\resized_image.jpg")
-                        ' The stream stays open for the whole pass because FromStream reads from
-                        ' it three times above.
+                        ' The stream stays open for the whole pass because the image decoded from
+                        ' it is read above.
                         bestandstream.Dispose()
                     Loop
                     ' OEMBackground ends at 1. That makes the Windows 7 logon screen use
@@ -289,14 +297,18 @@ Public Class Form1
                     ' just below.
                     Dim registerkey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background", True)
                     registerkey.SetValue("OEMBackground", 0, RegistryValueKind.DWord)
+                    registerkey.Close()
                     registerkey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background", True)
                     registerkey.SetValue("OEMBackground", 1, RegistryValueKind.DWord)
+                    registerkey.Close()
                     ' Overwrite is on, so any earlier custom background is replaced. Writing under
                     ' system32 needs administrator rights; a failure here is not caught.
                     File.Copy(My.Application.Info.DirectoryPath & "\resized_image.jpg", Environment.GetEnvironmentVariable("windir", EnvironmentVariableTarget.Machine).ToString & "\system32\oobe\info\backgrounds\backgroundDefault.jpg", True)
 
                     Dim bestandstreams = New FileStream(My.Application.Info.DirectoryPath & "\resized_image.jpg", FileMode.Open, FileAccess.Read)
-                    Panel2.BackgroundImage = System.Drawing.Image.FromStream(bestandstreams)
+                    Dim geheugen As New MemoryStream
+                    bestandstreams.CopyTo(geheugen)
+                    Panel2.BackgroundImage = System.Drawing.Image.FromStream(geheugen)
                     bestandstreams.Dispose()
                     File.Delete(My.Application.Info.DirectoryPath & "\resized_image.jpg")
                     MessageBox.Show(lang.get_lang_line(My.Settings.Taal, 29), lang.get_lang_line(My.Settings.Taal, 25), MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -305,8 +317,10 @@ Public Class Form1
             Else
                 Dim registerkey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background", True)
                 registerkey.SetValue("OEMBackground", 0, RegistryValueKind.DWord)
+                registerkey.Close()
                 registerkey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background", True)
                 registerkey.SetValue("OEMBackground", 1, RegistryValueKind.DWord)
+                registerkey.Close()
                 File.Copy(OpenFileDialog1.FileName, Environment.GetEnvironmentVariable("windir", EnvironmentVariableTarget.Machine).ToString & "\system32\oobe\info\backgrounds\backgroundDefault.jpg", True)
 
 
@@ -395,15 +409,18 @@ Public Class Form1
 
                             Dim bestandstream = New FileStream(item, FileMode.Open, FileAccess.Read)
 
-                            Dim oldxsize = System.Drawing.Image.FromStream(bestandstream).Height / 100 * resize_count
-                            Dim oldysize = System.Drawing.Image.FromStream(bestandstream).Width / 100 * resize_count
+                            Dim bronimg = System.Drawing.Image.FromStream(bestandstream)
+                            Dim oldxsize = bronimg.Height / 100 * resize_count
+                            Dim oldysize = bronimg.Width / 100 * resize_count
                             Dim newimagex As Integer = oldysize
                             Dim newimagey As Integer = oldxsize
                             Dim tempimg As New Drawing.Bitmap(newimagex, newimagey)
                             Using g As Graphics = Graphics.FromImage(tempimg)
-                                g.DrawImage(System.Drawing.Image.FromStream(bestandstream), 0, 0, tempimg.Width, tempimg.Height)
+                                g.DrawImage(bronimg, 0, 0, tempimg.Width, tempimg.Height)
                             End Using
                             tempimg.Save(My.Application.Info.DirectoryPath & "\resized_image.jpg", Imaging.ImageFormat.Jpeg)
+                            bronimg.Dispose()
+                            tempimg.Dispose()
 
                             If filesize < 1024 Then
                                 resize_count = resize_count - 10
@@ -411,21 +428,26 @@ Public Class Form1
                                 resize_count = resize_count - 20
                             ElseIf filesize < 4096 Then
                                 resize_count = resize_count - 30
-                            ElseIf filesize > 4096 Then
+                            ElseIf filesize >= 4096 Then
                                 resize_count = resize_count - 40
                             End If
+                            If resize_count < 1 Then resize_count = 1
                             bestandgroote = GetFileSize(My.Application.Info.DirectoryPath & "\resized_image.jpg")
                             bestandstream.Dispose()
 
                         Loop
                         Dim registerkey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background", True)
                         registerkey.SetValue("OEMBackground", 0, RegistryValueKind.DWord)
+                        registerkey.Close()
                         registerkey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background", True)
                         registerkey.SetValue("OEMBackground", 1, RegistryValueKind.DWord)
+                        registerkey.Close()
                         File.Copy(My.Application.Info.DirectoryPath & "\resized_image.jpg", Environment.GetEnvironmentVariable("windir", EnvironmentVariableTarget.Machine).ToString & "\system32\oobe\info\backgrounds\backgroundDefault.jpg", True)
 
                         Dim bestandstreams = New FileStream(My.Application.Info.DirectoryPath & "\resized_image.jpg", FileMode.Open, FileAccess.Read)
-                        Panel2.BackgroundImage = System.Drawing.Image.FromStream(bestandstreams)
+                        Dim geheugen As New MemoryStream
+                        bestandstreams.CopyTo(geheugen)
+                        Panel2.BackgroundImage = System.Drawing.Image.FromStream(geheugen)
                         bestandstreams.Dispose()
                         File.Delete(My.Application.Info.DirectoryPath & "\resized_image.jpg")
                         MessageBox.Show(lang.get_lang_line(My.Settings.Taal, 29), lang.get_lang_line(My.Settings.Taal, 25), MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -434,8 +456,10 @@ Public Class Form1
                 Else
                     Dim registerkey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background", True)
                     registerkey.SetValue("OEMBackground", 0, RegistryValueKind.DWord)
+                    registerkey.Close()
                     registerkey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background", True)
                     registerkey.SetValue("OEMBackground", 1, RegistryValueKind.DWord)
+                    registerkey.Close()
 
                     File.Copy(item, Environment.GetEnvironmentVariable("windir", EnvironmentVariableTarget.Machine).ToString & "\system32\oobe\info\backgrounds\backgroundDefault.jpg", True)
 

@@ -23,6 +23,7 @@ Public Class eerste
             If Not stringname.Contains("Windows 7") Then
                 MessageBox.Show("Only Windows 7 is supported." & Chr(13) & Chr(10) & "Alleen Windows 7 word ondersteund.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.Close()
+                Exit Sub
             End If
             If Not My.Settings.Taal = "" Then
                 lang.set_language(My.Settings.Taal)
