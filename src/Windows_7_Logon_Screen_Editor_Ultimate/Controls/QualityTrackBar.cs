@@ -57,7 +57,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Controls
             if (down == true)
             {
                 // A pointer past the right edge gives the full width, so a fast drag reaches 100.
-                pictureBox1.Size = new System.Drawing.Size(System.Math.Min(e.X, this.Width - 3), pictureBox1.Size.Height);
+                pictureBox1.Size = new System.Drawing.Size(System.Math.Min(e.X, this.Width), pictureBox1.Size.Height);
                 int val = (int)((((double)pictureBox1.Size.Width / (double)(this.Width-3))) * 100.0);
                 if (val > 100)
                 {
@@ -84,7 +84,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Controls
         {
             if (down == true)
             {
-                pictureBox1.Size = new System.Drawing.Size(System.Math.Min(e.X, this.Width - 3), pictureBox1.Size.Height);
+                pictureBox1.Size = new System.Drawing.Size(System.Math.Min(e.X, this.Width), pictureBox1.Size.Height);
                 int val = (int)((((double)pictureBox1.Size.Width / (double)(this.Width-3))) * 100.0);
                 if (val > 100)
                 {
