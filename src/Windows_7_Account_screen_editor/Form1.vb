@@ -20,7 +20,7 @@ Public Class Form1
         Public cxLeftWidth As Integer
         Public cxRightWidth As Integer
         Public cyTopHeight As Integer
-        Public cyButtomheight As Integer
+        Public cyBottomHeight As Integer
     End Structure
     <Runtime.InteropServices.DllImport("dwmapi.dll")> Overloads Shared Function DwmExtendFrameIntoClientArea(ByVal hWnd As IntPtr, ByRef pMarinset As MARGINS) As Integer
     End Function
@@ -43,7 +43,7 @@ Public Class Form1
     '
 #Region "form1 load"
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim seramicsvalue As Integer
+        Dim oembackgroundvalue As Integer
         lang.picture()
 
         Try
@@ -68,28 +68,26 @@ Public Class Form1
 
             BackColor = Color.Black
 
-            Dim hwnd As IntPtr
             Dim marginset As MARGINS
             marginset = New MARGINS()
             marginset.cxLeftWidth = 0
             marginset.cxRightWidth = 0
             marginset.cyTopHeight = 0
-            marginset.cyButtomheight = 61
-            hwnd = Handle
-            Dim r As Integer = DwmExtendFrameIntoClientArea(Handle, marginset)
+            marginset.cyBottomHeight = 61
+            DwmExtendFrameIntoClientArea(Handle, marginset)
         Else
             aeropanel.BackgroundImage = My.Resources.kleurnonaero
         End If
-        Label1.Text = Environment.UserName.ToString
+        Label1.Text = Environment.UserName
         Try
 
             ' The key is opened writable, which needs administrator rights. Any failure here shows
             ' a message and End closes the program. A missing OEMBackground value converts to 0,
             ' which counts as the default background.
             Dim registerkey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background", True)
-            seramicsvalue = registerkey.GetValue("OEMBackground")
+            oembackgroundvalue = registerkey.GetValue("OEMBackground")
             registerkey.Close()
-            If seramicsvalue = 1 Then
+            If oembackgroundvalue = 1 Then
                 ' The current custom image is previewed only when the flag is 1 and the file
                 ' exists. With flag 0, the built-in preview from the designer stays.
                 If File.Exists(Environment.GetEnvironmentVariable("windir", EnvironmentVariableTarget.Machine).ToString & "\system32\oobe\info\backgrounds\backgroundDefault.jpg") Then
@@ -231,7 +229,7 @@ Public Class Form1
         input = OpenFileDialog1.ShowDialog()
 
         If input <> DialogResult.Cancel Then
-            filesize = GetFileSize(OpenFileDialog1.FileName.ToString)
+            filesize = GetFileSize(OpenFileDialog1.FileName)
             If filesize > 256 Then
                 Dim text As String
                 Dim MsgBoxResult As DialogResult
@@ -250,15 +248,14 @@ Public Class Form1
 
                         Dim bestandstream = New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read)
 
-                        ' Every pass rescales the original file, not the previous output. The x/y
-                        ' names are swapped and swapped back below, so the bitmap gets width ×
-                        ' height at resize_count percent. For example, 1920 × 1080 at 80 gives
-                        ' 1536 × 864, rounded to Integer on assignment.
+                        ' Every pass rescales the original file, not the previous output. The bitmap
+                        ' gets width × height at resize_count percent. For example, 1920 × 1080 at
+                        ' 80 gives 1536 × 864, rounded to Integer on assignment.
                         Dim bronimg = System.Drawing.Image.FromStream(bestandstream)
-                        Dim oldxsize = bronimg.Height / 100 * resize_count
-                        Dim oldysize = bronimg.Width / 100 * resize_count
-                        Dim newimagex As Integer = oldysize
-                        Dim newimagey As Integer = oldxsize
+                        Dim oldysize = bronimg.Height / 100 * resize_count
+                        Dim oldxsize = bronimg.Width / 100 * resize_count
+                        Dim newimagex As Integer = oldxsize
+                        Dim newimagey As Integer = oldysize
                         Dim tempimg As New Drawing.Bitmap(newimagex, newimagey)
                         Using g As Graphics = Graphics.FromImage(tempimg)
                             g.DrawImage(bronimg, 0, 0, tempimg.Width, tempimg.Height)
@@ -410,10 +407,10 @@ Public Class Form1
                             Dim bestandstream = New FileStream(item, FileMode.Open, FileAccess.Read)
 
                             Dim bronimg = System.Drawing.Image.FromStream(bestandstream)
-                            Dim oldxsize = bronimg.Height / 100 * resize_count
-                            Dim oldysize = bronimg.Width / 100 * resize_count
-                            Dim newimagex As Integer = oldysize
-                            Dim newimagey As Integer = oldxsize
+                            Dim oldysize = bronimg.Height / 100 * resize_count
+                            Dim oldxsize = bronimg.Width / 100 * resize_count
+                            Dim newimagex As Integer = oldxsize
+                            Dim newimagey As Integer = oldysize
                             Dim tempimg As New Drawing.Bitmap(newimagex, newimagey)
                             Using g As Graphics = Graphics.FromImage(tempimg)
                                 g.DrawImage(bronimg, 0, 0, tempimg.Width, tempimg.Height)

@@ -184,7 +184,7 @@ Public Class Init
     Public Sub picture()
         ' Any failure, such as a missing bitmap, leaves the picture unchanged without an error.
         On Error Resume Next
-        Dim original As String = System.Environment.GetEnvironmentVariable("TEMP") & "\" & System.Environment.UserName.ToString & ".bmp"
+        Dim original As String = System.Environment.GetEnvironmentVariable("TEMP") & "\" & System.Environment.UserName & ".bmp"
         Dim original_pic As Image = System.Drawing.Image.FromFile(original)
         ' A width of 126 gives 126 / 1.431818... = 88. Assigning to Integer rounds the result.
         Dim original_width As Integer = original_pic.Width / 1.431818181818182

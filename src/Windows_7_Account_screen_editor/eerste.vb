@@ -9,7 +9,7 @@ Public Class eerste
     Private Sub startup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' An existing language file is never overwritten.
         If Not System.IO.File.Exists(My.Application.Info.DirectoryPath & "\ASELF.lang") Then
-            IO.File.WriteAllText(My.Application.Info.DirectoryPath & "\ASELF.lang", My.Resources.ASEL.ToString())
+            IO.File.WriteAllText(My.Application.Info.DirectoryPath & "\ASELF.lang", My.Resources.ASEL)
             ComboBox1.Items.Clear()
             lang.get_languages()
         Else
