@@ -71,8 +71,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Forms
             // can append the percentage to it.
             timertext = lang.GetControlText(this, "QualityText");
 
-            string directoryinfo = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\\Windows 7 Account Screen Editor";
-            DirectoryInfo di = new DirectoryInfo(directoryinfo + "\\Languages");
+            DirectoryInfo di = new DirectoryInfo(mainfolder + "\\Languages");
             FileInfo[] Files = di.GetFiles();
 
             foreach (FileInfo fi in Files)
@@ -93,7 +92,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Forms
                 comboBox1.Enabled = false;
             }
             
-            TextReader tr = new StreamReader(directoryinfo + "\\Config.dat");
+            TextReader tr = new StreamReader(mainfolder + "\\Config.dat");
             string line;
             // The line is read before Peek is tested, so the last line is handled even without a
             // trailing newline.
@@ -181,8 +180,8 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Forms
             } while (tr1.Peek() != -1);
             tr1.Close();
 
-            DirectoryInfo EXEDIR1 = new DirectoryInfo(mainfolder + "\\Languages");
-            FileInfo[] Files1 = EXEDIR1.GetFiles();
+            DirectoryInfo LanguagesDir = new DirectoryInfo(mainfolder + "\\Languages");
+            FileInfo[] Files1 = LanguagesDir.GetFiles();
             foreach (FileInfo fi1 in Files1)
             {
                 if (fi1.Extension == ".lef")
