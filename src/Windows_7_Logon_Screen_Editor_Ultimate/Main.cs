@@ -547,8 +547,8 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate
             if (Environment.OSVersion.Version.Major >= 6)
             {
                 WTA_OPTIONS options = new WTA_OPTIONS();
-                options.Flags = (uint)(WTNCA_NOSYSMENU | WTNCA_NODRAWICON);
-                options.Mask = (uint)(WTNCA_NOSYSMENU | WTNCA_NODRAWICON);
+                options.Flags = WTNCA_NOSYSMENU | WTNCA_NODRAWICON;
+                options.Mask = WTNCA_NOSYSMENU | WTNCA_NODRAWICON;
                 SetWindowThemeAttribute(this.Handle, WindowThemeAttributeType.WTA_NONCLIENT, ref options,
                     (uint)Marshal.SizeOf(typeof(WTA_OPTIONS)));
             }
@@ -654,7 +654,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate
             e.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias;
             e.Graphics.CompositingQuality = CompositingQuality.AssumeLinear;
             Image branding = new Branding.GetBranding().GetImageBranding();
-            e.Graphics.DrawImage(branding, Convert.ToInt32(Convert.ToDouble(this.PreviewPanel.Width / 2D) - Convert.ToDouble(branding.Width / 2D)), PreviewPanel.Height - 73, branding.Width, branding.Height);
+            e.Graphics.DrawImage(branding, Convert.ToInt32(this.PreviewPanel.Width / 2D - branding.Width / 2D), PreviewPanel.Height - 73, branding.Width, branding.Height);
             if (shutdown_enabled)
             {
                 e.Graphics.DrawImage(Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.shutdown_button, this.PreviewPanel.Width - 92, this.PreviewPanel.Height - 62, Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.shutdown_button.Width, Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.shutdown_button.Height);
@@ -720,24 +720,24 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate
             e.Graphics.DrawString(Environment.GetEnvironmentVariable("USERNAME"), drawFont, Brushes.White, this.PreviewPanel.Width / 2 - (int)(textsize.Width / 2), this.PreviewPanel.Height / 2 + 73, StringFormat.GenericDefault);
             drawFont.Dispose();
             shadow.Dispose();
-            Image datenext = null;
+            Image nextbutton = null;
             if (Style == Type.type1)
             {
-                datenext = Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.button_next_normal;
+                nextbutton = Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.button_next_normal;
             }
             else if (Style == Type.type2)
             {
-                datenext = Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.button_next_normal_3;
+                nextbutton = Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.button_next_normal_3;
             }
             else if (Style == Type.type3)
             {
-                datenext = Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.button_next_normal_2;
+                nextbutton = Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.button_next_normal_2;
             }
             Image textbox = Windows_7_Logon_Screen_Editor_Ultimate.Properties.Resources.passwordbox;
             e.Graphics.DrawImage(textbox, this.PreviewPanel.Width / 2 - textbox.Width / 2, this.PreviewPanel.Height / 2 + 115, textbox.Width, textbox.Height);
             // The arrow starts 5 px past the box's right edge; on a 648 px panel that is x = 324 +
             // box width / 2 + 5, and it sits 2 px higher than the box.
-            e.Graphics.DrawImage(datenext, this.PreviewPanel.Width / 2 - textbox.Width / 2 + textbox.Width + 5, this.PreviewPanel.Height / 2 + 113, datenext.Width, datenext.Height);
+            e.Graphics.DrawImage(nextbutton, this.PreviewPanel.Width / 2 - textbox.Width / 2 + textbox.Width + 5, this.PreviewPanel.Height / 2 + 113, nextbutton.Width, nextbutton.Height);
         }
 
         private void toolStripButton4_Click(object sender, EventArgs e)

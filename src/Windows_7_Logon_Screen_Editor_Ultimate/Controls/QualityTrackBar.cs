@@ -34,7 +34,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Controls
             pictureBox1.Size = new System.Drawing.Size(e.X, pictureBox1.Size.Height);
             // Inverse of SetValue: a click at X 147 on a 297-wide control gives 147 / 294 * 100 =
             // 50, and the cast truncates any fraction.
-            int val = (int)((((double)pictureBox1.Size.Width / (double)(this.Width-3))) * 100.0);
+            int val = (int)((double)pictureBox1.Size.Width / (this.Width - 3) * 100.0);
             if (val > 100)
             {
                 val = 100;
@@ -58,7 +58,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Controls
             {
                 // A pointer past the right edge gives the full width, so a fast drag reaches 100.
                 pictureBox1.Size = new System.Drawing.Size(System.Math.Min(e.X, this.Width), pictureBox1.Size.Height);
-                int val = (int)((((double)pictureBox1.Size.Width / (double)(this.Width-3))) * 100.0);
+                int val = (int)((double)pictureBox1.Size.Width / (this.Width - 3) * 100.0);
                 if (val > 100)
                 {
                     val = 100;
@@ -72,7 +72,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Controls
             // The picture box sits at (0, 0), so its own X coordinate equals the control's and the
             // same formula applies.
             pictureBox1.Size = new System.Drawing.Size(e.X, pictureBox1.Size.Height);
-            int val = (int)((((double)pictureBox1.Size.Width / (double)(this.Width-3))) * 100.0);
+            int val = (int)((double)pictureBox1.Size.Width / (this.Width - 3) * 100.0);
             if (val > 100)
             {
                 val = 100;
@@ -85,7 +85,7 @@ namespace Windows_7_Logon_Screen_Editor_Ultimate.Controls
             if (down == true)
             {
                 pictureBox1.Size = new System.Drawing.Size(System.Math.Min(e.X, this.Width), pictureBox1.Size.Height);
-                int val = (int)((((double)pictureBox1.Size.Width / (double)(this.Width-3))) * 100.0);
+                int val = (int)((double)pictureBox1.Size.Width / (this.Width - 3) * 100.0);
                 if (val > 100)
                 {
                     val = 100;
